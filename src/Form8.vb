@@ -7,6 +7,71 @@ Public Class Form8
     Public JVLink As AxJVLink '今開いているJV-Link
     Public sid As String 'JVInit用ID
     Public pForm As Form5
+    '**************************************************************************************
+    ' Load時の処理
+    '**************************************************************************************
+    Private Sub Form8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim buff As String
+        Dim filename As String
+        Dim idxCnt As Integer
+
+        'JVInitの実行
+        ReturnCode = JVLink.JVInit(sid)
+        If ReturnCode <> 0 Then
+            MsgBox("JVInitエラー。RC=" + CStr(ReturnCode))
+            Me.Close()
+            Exit Sub
+        End If
+
+        'JVRTOpenの実行
+        ReturnCode = JVLink.JVRTOpen(pForm.TextBox1.Text, pForm.TextBox2.Text)
+        If ReturnCode < 0 Then
+            MsgBox("JVRTOpenエラー。RC=" + CStr(ReturnCode))
+            JVLink.JVClose()
+            Me.Close()
+            Exit Sub
+        End If
+
+        ListView1.Columns.Add("No.", 40, HorizontalAlignment.Right)
+        ListView1.Columns.Add("レコード種別", 90, HorizontalAlignment.Left)
+        ListView1.Columns.Add("データ区分", 80, HorizontalAlignment.Left)
+        ListView1.Columns.Add("作成年月日", 90, HorizontalAlignment.Left)
+        ListView1.Columns.Add("レコード長", 80, HorizontalAlignment.Right)
+        ListView1.Columns.Add("", 0, HorizontalAlignment.Left)
+
+        idxCnt = 0
+        buff = New String(Chr(0), 150000)
+
+        Dim ErrFlg As Boolean = False
+        Do While True
+            ReturnCode = JVLink.JVRead(buff, 150000, filename)
+
+            If ReturnCode > 0 Then '正常終了
+                idxCnt = idxCnt + 1
+                ListView1.Items.Add(idxCnt.ToString)
+                ListView1.Items(idxCnt - 1).SubItems.Add(buff.Substring(0, 2))
+                ListView1.Items(idxCnt - 1).SubItems.Add(buff.Substring(2, 1))
+                ListView1.Items(idxCnt - 1).SubItems.Add(buff.Substring(3, 8))
+                ListView1.Items(idxCnt - 1).SubItems.Add(ReturnCode.ToString)
+                ListView1.Items(idxCnt - 1).SubItems.Add(buff)
+
+            ElseIf ReturnCode = 0 Then '全ファイルを読み終わった場合
+                Exit Do
+
+            ElseIf ReturnCode < -1 Then '-1 はファイルの切れ目
+                MsgBox("JVReadエラー。RC=" + CStr(ReturnCode))
+                ErrFlg = True
+                Exit Do
+            End If
+        Loop
+
+        'JVCloseの実行
+        JVLink.JVClose()
+
+        If ErrFlg = True Then
+            Me.Close()
+        End If
+    End Sub
     ''' <summary>
     ''' クリア(キャンセル)ボタン押下時処理
     ''' </summary>
