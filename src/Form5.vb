@@ -80,7 +80,11 @@ Public Class Form5
         form6.pForm = Me
         Me.AddOwnedForm(form6)
         form6.Location = New Point(Me.Right, Me.Top)
-        form6.Show()
+        Try
+            form6.Show()
+        Catch ex As NullReferenceException When form6.IsDisposed
+            'Mono では、メニューを持つフォームが Load 中に閉じると Show が例外を返す(フォームは閉じている)
+        End Try
     End Sub
 
     '**************************************************************************************
