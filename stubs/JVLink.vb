@@ -96,7 +96,7 @@ Namespace AxJVDTLabLib
             Dim picked As New List(Of String)
             For Each file As String In Directory.GetFiles(DataDir, "*.jvd", SearchOption.AllDirectories)
                 Dim name As String = Path.GetFileName(file)
-                If name.Length <> 30 OrElse Not IsDigits(name.Substring(12, 14)) Then Continue For
+                If name.Length <> 30 OrElse Not IsDigits(Provision(file)) Then Continue For
                 If Not codes.Contains(name.Substring(0, 4)) AndAlso
                    Not codes.Contains(Path.GetFileName(Path.GetDirectoryName(file))) Then Continue For
                 Dim t As String = Provision(file)
@@ -195,6 +195,7 @@ Namespace AxJVDTLabLib
         Public Function JVMVOpen(ByVal movietype As String, ByVal searchkey As String) As Integer
             Dim fromDate As String = "00000000"
             Dim horse As String = Nothing
+            If (movietype = "11" AndAlso searchkey.Length < 8) OrElse (movietype = "12" AndAlso searchkey.Length < 18) Then Return -403
             Select Case movietype
                 Case "11"
                     fromDate = searchkey.Substring(0, 8)
