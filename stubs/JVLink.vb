@@ -96,10 +96,11 @@ Namespace AxJVDTLabLib
             Dim picked As New List(Of String)
             For Each file As String In Directory.GetFiles(DataDir, "*.jvd", SearchOption.AllDirectories)
                 Dim name As String = Path.GetFileName(file)
-                If name.Length <> 30 OrElse Not IsDigits(Provision(file)) Then Continue For
+                If name.Length <> 30 Then Continue For
+                Dim t As String = Provision(file)
+                If Not IsDigits(t) Then Continue For
                 If Not codes.Contains(name.Substring(0, 4)) AndAlso
                    Not codes.Contains(Path.GetFileName(Path.GetDirectoryName(file))) Then Continue For
-                Dim t As String = Provision(file)
                 If String.CompareOrdinal(t, times(0)) > 0 AndAlso String.CompareOrdinal(t, totime) <= 0 Then
                     picked.Add(file)
                 End If
