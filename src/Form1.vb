@@ -662,6 +662,9 @@ JVClose:
     Private Sub Data_Statistic(ByVal fName As String)
         Dim datatype As String
         int_Tindex = int_Tindex + 1
+        If int_Tindex > UBound(str_Tfilename) Then
+            ReDim Preserve str_Tfilename(int_Tindex * 2), str_Tfileymd(int_Tindex * 2), str_Tteikyotime(int_Tindex * 2), str_Tdatatype(int_Tindex * 2)
+        End If
         str_Tfilename(int_Tindex) = fName
         str_Tfileymd(int_Tindex) = Mid(fName, 5, 8)
         str_Tteikyotime(int_Tindex) = Mid(fName, 13, 14)
@@ -694,7 +697,7 @@ JVClose:
             Case "RCTW"
                 TCOV_Count = TCOV_Count + 1
                 RCTW_Count = RCTW_Count + 1
-            Case "RATW"
+            Case "RAUW"
                 TCOV_Count = TCOV_Count + 1
                 RAUW_Count = RAUW_Count + 1
             Case "SEUW"
@@ -1281,6 +1284,8 @@ JVClose:
 
         H1VM_Count = 0
         H1MM_Count = 0
+        H6VM_Count = 0
+        H6MM_Count = 0
 
         O1VM_Count = 0
         O1MM_Count = 0
@@ -2686,7 +2691,7 @@ nextread:
 
 JVClose:
             JVRC = AxJVLink1.JVClose()
-            Process.Start(editerPath, temporaryFilePath)
+            If temporaryFilePath IsNot Nothing Then Process.Start(editerPath, temporaryFilePath)
 dataerr:
         End If
 

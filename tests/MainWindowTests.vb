@@ -87,6 +87,23 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Job03_ReadOfMoreThanTenThousandFilesCountsThemAll()
+        ' 10001 files, already downloaded (the save folder is the store's own folder).
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "jvtest-" & Guid.NewGuid().ToString("N"), "RACE")
+        Directory.CreateDirectory(dir)
+        For i As Integer = 0 To 10000
+            File.WriteAllText(Path.Combine(dir, "RASW20230722" & New DateTime(2023, 7, 23).AddSeconds(i).ToString("yyyyMMddHHmmss") & ".jvd"), "RA" & vbCrLf)
+        Next
+        Using f As Form1 = StartForm1()
+            Environment.SetEnvironmentVariable("JVLINK_DATA", Path.GetDirectoryName(dir))
+            Environment.SetEnvironmentVariable("JVLINK_SAVE", dir)
+            Assert.Empty(Fetch(f, "RACE", "20230101000000"))
+            Assert.Equal("RecordCount = 10001", f.Label9.Text)
+        End Using
+        Directory.Delete(Path.GetDirectoryName(dir), True)
+    End Sub
+
+    <Fact>
     Public Sub Job03_OpenErrorAndNoDataGiveTheirMessages()
         Using f As Form1 = StartForm1()
             Assert.Equal({"JVOpenエラー。RC=-203"}, Fetch(f, "RAC", "20230101000000"))
