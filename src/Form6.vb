@@ -38,21 +38,21 @@ Public Class Form6
         sFromTime = pForm.TextBox7.Text
         sKey = pForm.TextBox9.Text
 
-        Dim sFinalRead As String
+        Dim sSearchKey As String
         ' Builds the second JVMVOpen argument from the data spec: "11" uses the from-time only,
         ' "12" the from-time followed by the key (time "A", key "B" gives "AB"), and "13" the key
         ' only. Any other spec falls back to the from-time.
         If sDataspec.Equals("11") Then
-            sFinalRead = sFromTime
+            sSearchKey = sFromTime
         ElseIf sDataspec.Equals("12") Then
-            sFinalRead = sFromTime + sKey
+            sSearchKey = sFromTime + sKey
         ElseIf sDataspec.Equals("13") Then
-            sFinalRead = sKey
+            sSearchKey = sKey
         Else
-            sFinalRead = sFromTime
+            sSearchKey = sFromTime
         End If
 
-        returnCode = JVLink.JVMVOpen(sDataspec, sFinalRead)
+        returnCode = JVLink.JVMVOpen(sDataspec, sSearchKey)
         ' Only negative codes are errors here. JVInit above fails on any nonzero code.
         If returnCode < 0 Then
             MsgBox("JVMVOpenエラー。RC=" + CStr(returnCode))
