@@ -100,14 +100,9 @@ Public Class Form8
     Private Sub setData(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseClick
         ' MultiSelect is off, so at most one row is selected and index 0 is that row.
         If ListView1.SelectedItems.Count > 0 Then
-            Dim LineL As Integer = 15000
-            Dim Line As New String(Chr(0), LineL)
-            Dim itm As New ListViewItem
-            itm = ListView1.SelectedItems(0)
             ' Column 5 carries the full text copied into pForm.TextBox12. pForm must be set before
             ' a row is clicked.
-            Line = itm.SubItems(5).Text
-            pForm.TextBox12.Text = Line
+            pForm.TextBox12.Text = ListView1.SelectedItems(0).SubItems(5).Text
         End If
     End Sub
 
