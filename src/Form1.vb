@@ -527,7 +527,6 @@ Public Class Form1
 
         Dim y, m, d As Integer
         Dim dt As DateTime
-        Dim wkString As String
         For i = 0 To FileAL.Count - 1
             y = Mid(FileAL(i), 1, 4)
             m = Mid(FileAL(i), 5, 2)
@@ -566,7 +565,6 @@ Public Class Form1
 
                         m = Mid(FileAL(i), 23, 2)
                         d = Mid(FileAL(i), 25, 2)
-                        wkString = Mid(FileAL(i), 15, 4)
 
                         If ListView1.Items(j).SubItems(ixj).Text = "-" Then
                             If CheckBox2.Checked = True Then
@@ -590,7 +588,6 @@ Public Class Form1
 
                         m = Mid(FileAL(i), 23, 2)
                         d = Mid(FileAL(i), 25, 2)
-                        wkString = Mid(FileAL(i), 15, 4)
 
                         If ListView1.Items(j).SubItems(ixj).Text = "-" Then
                             If CheckBox2.Checked = True Then
