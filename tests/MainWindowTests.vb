@@ -1,4 +1,4 @@
-''' <summary>Jobs 1-11: the main window, Form1, on the JV-Link stand-in and its sample store.</summary>
+''' <summary>The main window, Form1, on the JV-Link stand-in and its sample store.</summary>
 Public Class MainWindowTests
     Private Const SID As String = "YOUR_SOFTWARE_ID"
 
@@ -7,7 +7,7 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
-    Public Sub Job01_StartShowsTheTableByTheSavedSettings()
+    Public Sub StartShowsTheTableByTheSavedSettings()
         SaveSetting("SD000001", "StartUp", "TitleFlag", "0")
         SaveSetting("SD000001", "StartUp", "FileYMD", "0")
         Using f As Form1 = StartForm1()
@@ -24,14 +24,14 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job02_SettingsButtonShowsNoMessageOnSuccess()
+    Public Sub SettingsButtonShowsNoMessageOnSuccess()
         Using f As Form1 = StartForm1()
             Assert.Empty(Answering(AddressOf f.Button1.PerformClick))
         End Using
     End Sub
 
     <Fact>
-    Public Sub Job03_FetchShowsGaugeOnceThenListsFilesAndFillsTheTable()
+    Public Sub FetchShowsGaugeOnceThenListsFilesAndFillsTheTable()
         SaveSetting("SD000001", "StartUp", "FullRead", "0")
         SaveSetting("SD000001", "StartUp", "FileYMD", "1")
         Using f As Form1 = StartForm1()
@@ -59,7 +59,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job03_RowLayoutFollowsTheProvisionDateAndToTime()
+    Public Sub RowLayoutFollowsTheProvisionDateAndToTime()
         SaveSetting("SD000001", "StartUp", "FileYMD", "0")
         Using f As Form1 = StartForm1()
             f.ComboBox3.Text = "20230901000000"
@@ -76,7 +76,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job03_FullReadReadsEveryRecord()
+    Public Sub FullReadReadsEveryRecord()
         SaveSetting("SD000001", "StartUp", "FullRead", "1")
         Using f As Form1 = StartForm1()
             Fetch(f, "RACE", "20230101000000")
@@ -87,7 +87,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job03_ReadOfMoreThanTenThousandFilesCountsThemAll()
+    Public Sub ReadOfMoreThanTenThousandFilesCountsThemAll()
         ' 10001 files, already downloaded (the save folder is the store's own folder).
         Dim dir As String = Path.Combine(Path.GetTempPath(), "jvtest-" & Guid.NewGuid().ToString("N"), "RACE")
         Directory.CreateDirectory(dir)
@@ -104,7 +104,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job03_OpenErrorAndNoDataGiveTheirMessages()
+    Public Sub OpenErrorAndNoDataGiveTheirMessages()
         Using f As Form1 = StartForm1()
             Assert.Equal({"JVOpenエラー。RC=-203"}, Fetch(f, "RAC", "20230101000000"))
             Assert.Equal({"JVOpenエラー。RC=-204"}, Fetch(f, "RACE", "2023"))
@@ -116,7 +116,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job04_GaugeCancelStopsTheRead()
+    Public Sub GaugeCancelStopsTheRead()
         Using f As Form1 = StartForm1()
             Fetch(f, "RACE", "20230101000000", Sub(g) If TypeOf g Is Form2 Then CType(g, Form2).Button1.PerformClick())
             Assert.Equal("RecordCount = ", f.Label9.Text)
@@ -128,7 +128,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job04_GaugeStatusErrorAborts()
+    Public Sub GaugeStatusErrorAborts()
         FreshStore()
         Using g As New Form2 With {.JVLink = New AxJVDTLabLib.AxJVLink(), .DownloadCount = 3}
             Dim result As DialogResult
@@ -138,7 +138,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job05_StopButtonStopsARead()
+    Public Sub StopButtonStopsARead()
         Using f As Form1 = StartForm1()
             ' The user clicks 処理中止 once the gauge is gone and the read has begun.
             Dim clickStop As FormClosedEventHandler = Sub() f.BeginInvoke(New MethodInvoker(AddressOf f.Button5.PerformClick))
@@ -154,7 +154,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job06_CalendarDatePutsFromTime()
+    Public Sub CalendarDatePutsFromTime()
         Using f As Form1 = StartForm1()
             Dim d As New Date(2023, 8, 5)
             GetType(MonthCalendar).GetMethod("OnDateSelected", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
@@ -164,7 +164,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job07_RowMenuOpensAFileInTheEditor()
+    Public Sub RowMenuOpensAFileInTheEditor()
         Dim editor As String = FakeEditor()
         Using f As Form1 = StartForm1()
             Fetch(f, "RACE", "20230101000000")
@@ -177,7 +177,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job08_ShowDataListsTheRowsFilesAndShowsTheChosenOne()
+    Public Sub ShowDataListsTheRowsFilesAndShowsTheChosenOne()
         Using f As Form1 = StartForm1()
             Fetch(f, "RACE", "20230101000000")
             RightClickRow(f, 27)
@@ -192,7 +192,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job09_EditorSettingSavesTheChosenFile()
+    Public Sub EditorSettingSavesTheChosenFile()
         Dim chosen As String = Path.GetTempFileName()
         Using f As Form1 = StartForm1()
             Answering(AddressOf f.Button4.PerformClick,
@@ -208,7 +208,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job10_QuickDataButtonOpensForm5WithWhatItNeeds()
+    Public Sub QuickDataButtonOpensForm5WithWhatItNeeds()
         Dim editor As String = FakeEditor()
         Using f As Form1 = StartForm1()
             Dim seen As Form5 = Nothing
@@ -228,7 +228,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job11_ClosingDeletesTempFilesAndSavesSettings()
+    Public Sub ClosingDeletesTempFilesAndSavesSettings()
         Dim temp As String = Path.GetTempFileName()
         Dim f As Form1 = StartForm1()
         CType(GetType(Form1).GetField("tempCol", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Collection).Add(temp)

@@ -1,4 +1,4 @@
-''' <summary>Jobs 12-15: the 速報系 window, Form5, set up as Form1's 速報系 button sets it up.</summary>
+''' <summary>The 速報系 window, Form5, set up as Form1's 速報系 button sets it up.</summary>
 Public Class QuickWindowTests
     Private ReadOnly editor As String = FakeEditor()
 
@@ -10,7 +10,7 @@ Public Class QuickWindowTests
     End Function
 
     <Fact>
-    Public Sub Job12_RealTimeDataGoesToTheEditorAndTheLog()
+    Public Sub RealTimeDataGoesToTheEditorAndTheLog()
         Using f As Form5 = StartForm5()
             f.TextBox1.Text = "0B12"
             f.TextBox2.Text = "20230812"
@@ -23,7 +23,7 @@ Public Class QuickWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job12_ErrorsGiveTheirMessages()
+    Public Sub ErrorsGiveTheirMessages()
         Using f As Form5 = StartForm5()
             f.TextBox1.Text = "0B12"
             f.TextBox2.Text = "20990101"
@@ -35,7 +35,7 @@ Public Class QuickWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job13_VideoListByTypeFillsTheKeysAndCopies()
+    Public Sub VideoListByTypeFillsTheKeysAndCopies()
         Using f As Form5 = StartForm5()
             f.TextBox7.Text = "20230801000000"
             f.TextBox9.Text = "2019105123"
@@ -64,7 +64,7 @@ Public Class QuickWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job13_UnknownVideoTypeGivesTheOpenError()
+    Public Sub UnknownVideoTypeGivesTheOpenError()
         Using f As Form5 = StartForm5()
             f.TextBox6.Text = "14"
             Assert.Equal({"JVMVOpenエラー。RC=-401"}, Answering(AddressOf f.Button2.PerformClick))
@@ -73,7 +73,7 @@ Public Class QuickWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job14_ChangeListShowsRecordsAndTheChosenOne()
+    Public Sub ChangeListShowsRecordsAndTheChosenOne()
         Using f As Form5 = StartForm5()
             f.TextBox1.Text = "0B14"
             f.TextBox2.Text = "20230812"
@@ -98,7 +98,7 @@ Public Class QuickWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job15_CoursePictureAndExplanation()
+    Public Sub CoursePictureAndExplanation()
         Using f As Form5 = StartForm5()
             f.TextBox3.Text = "05101600"
             f.Button4.PerformClick()
