@@ -5,7 +5,7 @@ Imports System.Reflection
 ''' <summary>What the tests share: the sample store, a stand-in editor, and answering modal windows.</summary>
 Public Module Helpers
     Public ReadOnly Store As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/store"))
-    Private ReadOnly Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Public ReadOnly Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     ''' <summary>Points JV-Link at the sample store and an empty save folder, so the next read downloads.</summary>
     Public Sub FreshStore()

@@ -157,8 +157,7 @@ Public Class MainWindowTests
     Public Sub CalendarDatePutsFromTime()
         Using f As Form1 = StartForm1()
             Dim d As New Date(2023, 8, 5)
-            GetType(MonthCalendar).GetMethod("OnDateSelected", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                .Invoke(f.MonthCalendar1, {New DateRangeEventArgs(d, d)})
+            GetType(MonthCalendar).GetMethod("OnDateSelected", Flags).Invoke(f.MonthCalendar1, {New DateRangeEventArgs(d, d)})
             Assert.Equal("20230805000000", f.ComboBox2.Text)
         End Using
     End Sub
@@ -198,10 +197,9 @@ Public Class MainWindowTests
             Answering(AddressOf f.Button4.PerformClick,
                       Sub(d)
                           If d.GetType().Name <> "DialogForm" Then Return
-                          Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                          Dim dlg As Object = d.GetType().GetField("owner", flags).GetValue(d)
-                          CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = chosen
-                          CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dlg), Button).PerformClick()
+                          Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
+                          CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = chosen
+                          CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(dlg), Button).PerformClick()
                       End Sub)
         End Using
         Assert.Equal(chosen, GetSetting("SD000001", "StartUp", "Editer", ""))
@@ -231,7 +229,7 @@ Public Class MainWindowTests
     Public Sub ClosingDeletesTempFilesAndSavesSettings()
         Dim temp As String = Path.GetTempFileName()
         Dim f As Form1 = StartForm1()
-        CType(GetType(Form1).GetField("tempCol", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Collection).Add(temp)
+        CType(GetType(Form1).GetField("tempCol", Flags).GetValue(f), Collection).Add(temp)
         f.CheckBox2.Checked = False
         f.CheckBox1.Checked = True
         f.Close()
